@@ -104,7 +104,7 @@ Public Class Form1
         Next
         ' Only the folder of the first chosen file is shown. The list itself keeps every full
         ' path.
-        txtOpen.Text = lstFiles(0).Substring(0, lstFiles(0).LastIndexOf("\"))
+        txtOpen.Text = lstFiles(0).Substring(0, lstFiles(0).LastIndexOf(IO.Path.DirectorySeparatorChar))
         MsgBox("您选择了" & lstFiles.Length & "个文件", MsgBoxStyle.Information, "提示")
     End Sub
 

@@ -86,7 +86,17 @@ Friend Class Ui
                End Sub
     End Function
 
-    Shared ReadOnly Cancel As Action(Of Form) = Sub(dialog) Press(dialog, "Cancel")
+    Public Shared ReadOnly Cancel As Action(Of Form) = Sub(dialog) Press(dialog, "Cancel")
+
+    ''' <summary>Makes a new temporary folder holding the named (empty) files.</summary>
+    Shared Function NewFolder(ParamArray files() As String) As String
+        Dim root = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        For Each name In files
+            Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(root, name)))
+            File.WriteAllText(Path.Combine(root, name), "")
+        Next
+        Return root
+    End Function
 
     Private Shared Sub Press(dialog As Form, text As String)
         dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = text).PerformClick()
