@@ -11,9 +11,9 @@ Public Class Form1
     Private Function GetFileName(ByVal FullName As String) As String
 
         Dim filer As String
-        ' Takes the text after the last backslash and cuts it at the last dot, so
+        ' Takes the text after the last directory separator and cuts it at the last dot, so
         ' "C:\pics\a.b.jpg" gives "a.b". A name with no dot makes Substring(0, -1) throw.
-        filer = FullName.Substring(FullName.LastIndexOf("\") + 1)
+        filer = FullName.Substring(FullName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         GetFileName = filer.Substring(0, filer.LastIndexOf("."))
     End Function
     Private Sub butOpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOpenFolder.Click
@@ -170,35 +170,35 @@ Public Class Form1
             ' txtADD2 before the extension, and rbADD3 writes over the file. For example, "a.png"
             ' saved as GIF when "a.gif" exists becomes "BAK_a.gif" with the default prefix. The
             ' prefixed or suffixed name is not checked again before saving.
-            If System.IO.File.Exists(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif") Then
+            If System.IO.File.Exists(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif") Then
                 If rbADD1.Checked = True Then
-                    g.Save(destPath & "\" & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
+                    g.Save(destPath & IO.Path.DirectorySeparatorChar & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
                 End If
                 If rbADD2.Checked = True Then
-                    g.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
+                    g.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
                 End If
                 If rbADD3.Checked = True Then
-                    g.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
+                    g.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
                 End If
             Else
-                g.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
+                g.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
 
             End If
         End If
         If chbBMP.Checked = True Then
             b = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
-            If System.IO.File.Exists(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp") Then
+            If System.IO.File.Exists(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp") Then
                 If rbADD1.Checked = True Then
-                    b.Save(destPath & "\" & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+                    b.Save(destPath & IO.Path.DirectorySeparatorChar & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
                 End If
                 If rbADD2.Checked = True Then
-                    b.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+                    b.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
                 End If
                 If rbADD3.Checked = True Then
-                    b.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+                    b.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
                 End If
             Else
-                b.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
+                b.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".bmp", System.Drawing.Imaging.ImageFormat.Bmp)
 
             End If
 
@@ -206,54 +206,54 @@ Public Class Form1
 
         If chbJPEG.Checked = True Then
             j = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
-            If System.IO.File.Exists(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg") Then
+            If System.IO.File.Exists(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg") Then
                 If rbADD1.Checked = True Then
-                    j.Save(destPath & "\" & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    j.Save(destPath & IO.Path.DirectorySeparatorChar & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
                 If rbADD2.Checked = True Then
-                    j.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    j.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
                 If rbADD3.Checked = True Then
-                    j.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    j.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
                 End If
             Else
-                j.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                j.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
 
             End If
 
         End If
         If chbPNG.Checked = True Then
             p = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
-            If System.IO.File.Exists(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png") Then
+            If System.IO.File.Exists(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png") Then
                 If rbADD1.Checked = True Then
-                    p.Save(destPath & "\" & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    p.Save(destPath & IO.Path.DirectorySeparatorChar & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
                 End If
                 If rbADD2.Checked = True Then
-                    p.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    p.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".png", System.Drawing.Imaging.ImageFormat.Png)
                 End If
                 If rbADD3.Checked = True Then
-                    p.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    p.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
                 End If
             Else
-                p.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                p.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".png", System.Drawing.Imaging.ImageFormat.Png)
 
             End If
 
         End If
         If chbTIFF.Checked = True Then
             t = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
-            If System.IO.File.Exists(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif") Then
+            If System.IO.File.Exists(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif") Then
                 If rbADD1.Checked = True Then
-                    t.Save(destPath & "\" & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
+                    t.Save(destPath & IO.Path.DirectorySeparatorChar & txtADD1.Text & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
                 If rbADD2.Checked = True Then
-                    t.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
+                    t.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & txtADD2.Text & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
                 If rbADD3.Checked = True Then
-                    t.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
+                    t.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
                 End If
             Else
-                t.Save(destPath & "\" & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
+                t.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".tif", System.Drawing.Imaging.ImageFormat.Tiff)
 
             End If
 

@@ -1,0 +1,32 @@
+Public Class ExitTests
+    <Fact>
+    Sub ExitEndsTheProgram()
+        Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JiePingLuanJian.exe")
+        Using program = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
+            Try
+                Dim window = ""
+                For tries = 1 To 300
+                    window = Xdotool("search --onlyvisible --name v1\.0\.5").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                    If window IsNot Nothing Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+                Threading.Thread.Sleep(1000)
+                Dim size = Xdotool("getwindowgeometry --shell " & window).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).ToDictionary(Function(l) l.Split("="c)(0), Function(l) CInt(l.Split("="c)(1)))
+                ' 退出's centre, at (398, 384) in the designer's 529 x 415 client area.
+                Xdotool($"mousemove --window {window} {size("WIDTH") * 398 \ 529} {size("HEIGHT") * 384 \ 415} click 1")
+                Assert.True(program.WaitForExit(30000))
+                Assert.Equal(0, program.ExitCode)
+            Finally
+                If Not program.HasExited Then program.Kill()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function Xdotool(arguments As String) As String
+        Using tool = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Dim output = tool.StandardOutput.ReadToEnd()
+            tool.WaitForExit()
+            Return output
+        End Using
+    End Function
+End Class
