@@ -2,11 +2,12 @@ Public Class ExitTests
     <Fact>
     Sub ExitEndsTheProgram()
         Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "JiePingLuanJian.exe")
+        Dim others = Windows()
         Using program = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
             Try
-                Dim window = ""
+                Dim window As String = Nothing
                 For tries = 1 To 300
-                    window = Xdotool("search --onlyvisible --name v1\.0\.5").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).FirstOrDefault()
+                    window = Windows().Except(others).FirstOrDefault()
                     If window IsNot Nothing Then Exit For
                     Threading.Thread.Sleep(100)
                 Next
@@ -21,6 +22,11 @@ Public Class ExitTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>The visible windows titled as Form1, this test host's own included.</summary>
+    Private Shared Function Windows() As String()
+        Return Xdotool("search --onlyvisible --name v1\.0\.5").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
 
     Private Shared Function Xdotool(arguments As String) As String
         Using tool = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
