@@ -29,7 +29,8 @@ Public Class ConvertTests
     Sub ConvertsEachSourceIntoEachCheckedFormat()
         Using ui As New Ui
             ui.Find(Of CheckBox)("chbAll").Checked = True
-            Assert.Equal("转换完成", Convert(ui))
+            Prepare(ui)
+            Assert.Equal("转换完成", Run(ui))
             Assert.Equal("2/2", ui.Find(Of Label)("L7").Text)
             Assert.Equal(10, Directory.GetFiles(dest).Length)
             Dim formats = {ImageFormat.Bmp, ImageFormat.Gif, ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Tiff}
@@ -50,7 +51,8 @@ Public Class ConvertTests
     <Fact>
     Sub TakenNameGetsThePrefixOrTheSuffixOrIsOverwritten()
         Using ui As New Ui
-            Convert(ui)
+            Prepare(ui)
+            Run(ui)
             Assert.Equal("转换完成", Run(ui))
             ui.Find(Of RadioButton)("rbADD2").Checked = True
             Assert.Equal("转换完成", Run(ui))
@@ -74,20 +76,18 @@ Public Class ConvertTests
             Dim timer = CType(GetType(JiePingLuanJian.Form1).GetProperty("Timer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ui.Form), Timer)
             Assert.Equal("请先设置必要的条件！", ui.Click("butChange"))
             Assert.False(timer.Enabled)
-            ui.Click("butOpenFolder", Ui.ChooseFolder(source))
-            ui.Click("Button5", Ui.ChooseFolder(dest))
+            Prepare(ui)
             ui.Find(Of CheckBox)("chbJPEG").Checked = False
             Assert.Equal("你没有选择要转换的格式！", ui.Click("butChange"))
             Assert.False(timer.Enabled)
         End Using
     End Sub
 
-    ''' <summary>Picks the source folder and the destination, then converts.</summary>
-    Private Function Convert(ui As Ui) As String
+    ''' <summary>Picks the source folder and the destination through their buttons.</summary>
+    Private Sub Prepare(ui As Ui)
         ui.Click("butOpenFolder", Ui.ChooseFolder(source))
         ui.Click("Button5", Ui.ChooseFolder(dest))
-        Return Run(ui)
-    End Function
+    End Sub
 
     ''' <summary>Clicks 转换 and returns the message that ends the run.</summary>
     Private Function Run(ui As Ui) As String
