@@ -12,7 +12,7 @@ Public Class ExitTests
                     Threading.Thread.Sleep(100)
                 Next
                 Threading.Thread.Sleep(1000)
-                Dim size = Xdotool("getwindowgeometry --shell " & window).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).ToDictionary(Function(l) l.Split("="c)(0), Function(l) CInt(l.Split("="c)(1)))
+                Dim size = Xdotool("getwindowgeometry --shell " & window).ToDictionary(Function(l) l.Split("="c)(0), Function(l) CInt(l.Split("="c)(1)))
                 ' 退出's centre, at (398, 384) in the designer's 529 x 415 client area.
                 Xdotool($"mousemove --window {window} {size("WIDTH") * 398 \ 529} {size("HEIGHT") * 384 \ 415} click 1")
                 Assert.True(program.WaitForExit(30000))
@@ -25,14 +25,15 @@ Public Class ExitTests
 
     ''' <summary>The visible windows titled as Form1, this test host's own included.</summary>
     Private Shared Function Windows() As String()
-        Return Xdotool("search --onlyvisible --name v1\.0\.5").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Return Xdotool("search --onlyvisible --name v1\.0\.5")
     End Function
 
-    Private Shared Function Xdotool(arguments As String) As String
+    ''' <summary>Runs xdotool and returns the lines it printed.</summary>
+    Private Shared Function Xdotool(arguments As String) As String()
         Using tool = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Dim output = tool.StandardOutput.ReadToEnd()
             tool.WaitForExit()
-            Return output
+            Return output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
         End Using
     End Function
 End Class

@@ -10,7 +10,7 @@ Friend Class Ui
     Implements IDisposable
 
     Public ReadOnly Form As New JiePingLuanJian.Form1
-    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly Messages As New List(Of String)
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private WithEvents answerer As New Timer With {.Interval = 50}
 
