@@ -7,8 +7,8 @@ Public Class SourceTests
     Sub ChosenFilesReplaceTheList()
         Dim a = Path.Combine(root, "a.png"), b = Path.Combine(root, "b.jpg")
         Using ui As New Ui
-            ui.Click("butOpenFile", Ui.ChooseFiles(Path.Combine(root, "sub", "d.gif")))
-            Assert.Equal("您选择了2个文件", ui.Click("butOpenFile", Ui.ChooseFiles(a, b)))
+            ui.Click("butOpenFile", Ui.ChooseFiles(Path.Combine(root, "sub"), "d.gif"))
+            Assert.Equal("您选择了2个文件", ui.Click("butOpenFile", Ui.ChooseFiles(root, "a.png", "b.jpg")))
             Assert.Equal({a, b}, ui.Sources())
             Assert.Equal(root, ui.Find(Of TextBox)("txtOpen").Text)
 

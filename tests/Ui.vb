@@ -78,10 +78,14 @@ Friend Class Ui
                End Sub
     End Function
 
-    ''' <summary>Types the files, quoted, into a file dialog's name box and clicks Open.</summary>
-    Shared Function ChooseFiles(ParamArray paths() As String) As Action(Of Form)
+    ''' <summary>Goes to the folder in a file dialog, as a user types it into the name box, then
+    ''' types the files' names there, quoted, and clicks Open.</summary>
+    Shared Function ChooseFiles(folder As String, ParamArray names() As String) As Action(Of Form)
         Return Sub(dialog)
-                   dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = """" & String.Join(""" """, paths) & """"
+                   Dim nameBox = dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                   nameBox.Text = folder
+                   Press(dialog, "Open")
+                   nameBox.Text = """" & String.Join(""" """, names) & """"
                    Press(dialog, "Open")
                End Sub
     End Function
