@@ -10,7 +10,7 @@ Friend Class Ui
     Implements IDisposable
 
     Public ReadOnly Form As New JiePingLuanJian.Form1
-    Private ReadOnly Messages As New List(Of String)
+    Private ReadOnly messages As New List(Of String)
     Private ReadOnly steps As New Queue(Of Action(Of Form))
     Private WithEvents answerer As New Timer With {.Interval = 50}
 
@@ -35,27 +35,27 @@ Friend Class Ui
         For Each s In dialogSteps
             steps.Enqueue(s)
         Next
-        Dim seen = Messages.Count
+        Dim seen = messages.Count
         Find(Of Button)(button).PerformClick()
-        Return If(Messages.Count > seen, Messages.Last(), Nothing)
+        Return If(messages.Count > seen, messages.Last(), Nothing)
     End Function
 
     ''' <summary>Pumps the form's messages until a message box has been answered.</summary>
     Function WaitForMessage() As String
-        Dim seen = Messages.Count
+        Dim seen = messages.Count
         Dim deadline = Date.Now.AddSeconds(60)
-        Do While Messages.Count = seen AndAlso Date.Now < deadline
+        Do While messages.Count = seen AndAlso Date.Now < deadline
             Application.DoEvents()
             Threading.Thread.Sleep(5)
         Loop
-        Return If(Messages.Count > seen, Messages.Last(), Nothing)
+        Return If(messages.Count > seen, messages.Last(), Nothing)
     End Function
 
     Private Sub Answer() Handles answerer.Tick
         For Each open As Form In Application.OpenForms
             If open Is Form Then Continue For
             If open.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
+                messages.Add(CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open)))
                 open.Close()
             ElseIf steps.Count > 0 Then
                 steps.Dequeue()(open)
