@@ -31,6 +31,7 @@ Public Class Form1
             MsgBox("您没有选择源文件夹！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
+        lstSS.Items.Clear()
         If chbSubfolders.Checked = True Then
             ' GetDirectories returns only the direct children of the chosen folder, so files in
             ' deeper subfolders are not picked up.
@@ -38,10 +39,9 @@ Public Class Form1
             lstFiles = System.IO.Directory.GetFiles(FolderOpen.SelectedPath)
             If lstFiles.Length <> 0 Then
                 For i = 0 To lstFiles.Length - 1
-                    ' EndsWith is case-sensitive and does not check for a dot, so "X.JPG" and
-                    ' "x.jpeg" are skipped, while any name that simply ends in these letters is
-                    ' added.
-                    If lstFiles(i).EndsWith("gif") Or lstFiles(i).EndsWith("jpg") Or lstFiles(i).EndsWith("bmp") Or lstFiles(i).EndsWith("png") Or lstFiles(i).EndsWith("tif") Then
+                    ' The name is compared in lower case and must end in a dot and one of the five
+                    ' extensions of the file dialog's filter, so "X.JPG" is added and "x.jpeg" is not.
+                    If lstFiles(i).ToLowerInvariant().EndsWith(".gif") Or lstFiles(i).ToLowerInvariant().EndsWith(".jpg") Or lstFiles(i).ToLowerInvariant().EndsWith(".bmp") Or lstFiles(i).ToLowerInvariant().EndsWith(".png") Or lstFiles(i).ToLowerInvariant().EndsWith(".tif") Then
                         lstSS.Items.Add(lstFiles(i))
                     End If
 
@@ -52,7 +52,7 @@ Public Class Form1
                     lstFiles = System.IO.Directory.GetFiles(lstFolders(i))
                     If lstFiles.Length <> 0 Then
                         For k = 0 To lstFiles.Length - 1
-                            If lstFiles(k).EndsWith("gif") Or lstFiles(k).EndsWith("jpg") Or lstFiles(k).EndsWith("bmp") Or lstFiles(k).EndsWith("png") Or lstFiles(k).EndsWith("tif") Then
+                            If lstFiles(k).ToLowerInvariant().EndsWith(".gif") Or lstFiles(k).ToLowerInvariant().EndsWith(".jpg") Or lstFiles(k).ToLowerInvariant().EndsWith(".bmp") Or lstFiles(k).ToLowerInvariant().EndsWith(".png") Or lstFiles(k).ToLowerInvariant().EndsWith(".tif") Then
                                 lstSS.Items.Add(lstFiles(k))
                             End If
 
@@ -67,7 +67,7 @@ Public Class Form1
             If lstFiles2.Length <> 0 Then
                 For i = 0 To lstFiles2.Length - 1
 
-                    If lstFiles2(i).EndsWith("gif") Or lstFiles2(i).EndsWith("jpg") Or lstFiles2(i).EndsWith("bmp") Or lstFiles2(i).EndsWith("png") Or lstFiles2(i).EndsWith("tif") Then
+                    If lstFiles2(i).ToLowerInvariant().EndsWith(".gif") Or lstFiles2(i).ToLowerInvariant().EndsWith(".jpg") Or lstFiles2(i).ToLowerInvariant().EndsWith(".bmp") Or lstFiles2(i).ToLowerInvariant().EndsWith(".png") Or lstFiles2(i).ToLowerInvariant().EndsWith(".tif") Then
                         lstSS.Items.Add(lstFiles2(i))
 
                     End If
@@ -76,8 +76,6 @@ Public Class Form1
                 Next
             End If
         End If
-        ' Picking a folder does not clear the list, so the count shown includes files from earlier
-        ' picks.
         MsgBox("源目录下共有" & lstSS.Items.Count & "个图片文件", MsgBoxStyle.Information, "提示")
         txtOpen.Text = FolderOpen.SelectedPath
     End Sub
@@ -97,7 +95,7 @@ Public Class Form1
             MsgBox("您没有选择源文件！", MsgBoxStyle.Information, "提示")
             Exit Sub
         End If
-        ' Picking files replaces the whole list, unlike picking a folder.
+        ' Picking files replaces the whole list, as picking a folder does.
         lstSS.Items.Clear()
         For i = 0 To lstFiles.Length - 1
             lstSS.Items.Add(lstFiles(i))

@@ -1,7 +1,7 @@
 Public Class SourceTests
     Implements IDisposable
 
-    Private ReadOnly root As String = Ui.NewFolder("a.png", "b.jpg", "c.bmp", "notes.txt", "sub/d.gif", "sub/deep/e.png")
+    Private ReadOnly root As String = Ui.NewFolder("a.png", "b.jpg", "c.bmp", "F.JPG", "notes.txt", "sub/d.gif", "sub/deep/e.png")
 
     <Fact>
     Sub ChosenFilesReplaceTheList()
@@ -21,15 +21,15 @@ Public Class SourceTests
     <Fact>
     Sub FolderGivesItsImagesAndThoseOfDirectSubfolders()
         Using ui As New Ui
-            Assert.Equal("源目录下共有3个图片文件", ui.Click("butOpenFolder", Ui.ChooseFolder(root)))
+            Assert.Equal("源目录下共有4个图片文件", ui.Click("butOpenFolder", Ui.ChooseFolder(root)))
             Assert.Equal(root, ui.Find(Of TextBox)("txtOpen").Text)
             ui.Find(Of CheckBox)("chbSubfolders").Checked = True
-            Assert.Equal("源目录下共有7个图片文件", ui.Click("butOpenFolder", Ui.ChooseFolder(root)))
+            Assert.Equal("源目录下共有5个图片文件", ui.Click("butOpenFolder", Ui.ChooseFolder(root)))
             Dim names = ui.Sources().Select(Function(f) f.Substring(root.Length + 1)).OrderBy(Function(f) f, StringComparer.Ordinal)
-            Assert.Equal({"a.png", "a.png", "b.jpg", "b.jpg", "c.bmp", "c.bmp", "sub/d.gif"}, names)
+            Assert.Equal({"F.JPG", "a.png", "b.jpg", "c.bmp", "sub/d.gif"}, names)
 
             Assert.Equal("您没有选择源文件夹！", ui.Click("butOpenFolder", Ui.Cancel))
-            Assert.Equal(7, ui.Sources().Length)
+            Assert.Equal(5, ui.Sources().Length)
             Assert.Equal(root, ui.Find(Of TextBox)("txtOpen").Text)
         End Using
     End Sub
