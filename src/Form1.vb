@@ -160,6 +160,8 @@ Public Class Form1
         Dim j As System.Drawing.Image
         Dim p As System.Drawing.Image
         Dim t As System.Drawing.Image
+        ' A file that cannot be read, or a target that cannot be written, is reported below.
+        On Error GoTo ConvertFailed
         If chbGIF.Checked = True Then
             ' Each checked format loads the source file again with FromFile, so one source is read
             ' up to five times per tick.
@@ -182,6 +184,7 @@ Public Class Form1
                 g.Save(destPath & IO.Path.DirectorySeparatorChar & GetFileName(CStr(lstSS.Items(fileConverted))) & ".gif", System.Drawing.Imaging.ImageFormat.Gif)
 
             End If
+            g.Dispose()
         End If
         If chbBMP.Checked = True Then
             b = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
@@ -200,6 +203,7 @@ Public Class Form1
 
             End If
 
+            b.Dispose()
         End If
 
         If chbJPEG.Checked = True Then
@@ -219,6 +223,7 @@ Public Class Form1
 
             End If
 
+            j.Dispose()
         End If
         If chbPNG.Checked = True Then
             p = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
@@ -237,6 +242,7 @@ Public Class Form1
 
             End If
 
+            p.Dispose()
         End If
         If chbTIFF.Checked = True Then
             t = System.Drawing.Image.FromFile(CStr(lstSS.Items(fileConverted)))
@@ -255,13 +261,23 @@ Public Class Form1
 
             End If
 
+            t.Dispose()
         End If
+NextFile:
         fileConverted = fileConverted + 1
         ' Maximum is set before Value, so Value, which is at most Items.Count, never goes above
         ' the bar's range.
         pb1.Maximum = lstSS.Items.Count
         pb1.Value = fileConverted
         L7.Text = CStr(fileConverted) + "/" + CStr(lstSS.Items.Count)
+        Exit Sub
+ConvertFailed:
+        ' The timer stops while the message is shown, so no tick meets the same file again; the
+        ' run then goes on with the next file.
+        Timer1.Enabled = False
+        MsgBox("无法转换：" & CStr(lstSS.Items(fileConverted)) & vbCrLf & Err.Description, MsgBoxStyle.Exclamation, "提示")
+        Timer1.Enabled = True
+        Resume NextFile
     End Sub
 
     Private Sub butChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butChange.Click

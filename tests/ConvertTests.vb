@@ -71,6 +71,18 @@ Public Class ConvertTests
     End Sub
 
     <Fact>
+    Sub UnreadableFileIsReportedAndTheRunGoesOn()
+        File.WriteAllText(Path.Combine(source, "c.png"), "not an image")
+        Using ui As New Ui
+            Prepare(ui)
+            Assert.StartsWith("无法转换：" & Path.Combine(source, "c.png"), Run(ui))
+            Assert.Equal("转换完成", ui.WaitForMessage())
+            Assert.Equal("3/3", ui.Find(Of Label)("L7").Text)
+            Assert.Equal({"a.jpg", "b.jpg"}, Directory.GetFiles(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
+        End Using
+    End Sub
+
+    <Fact>
     Sub RefusesWithoutSourceAndDestinationOrWithoutFormat()
         Using ui As New Ui
             Dim timer = CType(GetType(JiePingLuanJian.Form1).GetProperty("Timer1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(ui.Form), Timer)
