@@ -39,9 +39,9 @@ Public Class Form1
             lstFiles = System.IO.Directory.GetFiles(FolderOpen.SelectedPath)
             If lstFiles.Length <> 0 Then
                 For i = 0 To lstFiles.Length - 1
-                    ' The name is compared in lower case and must end in a dot and one of the five
-                    ' extensions of the file dialog's filter, so "X.JPG" is added and "x.jpeg" is not.
-                    If lstFiles(i).ToLowerInvariant().EndsWith(".gif") Or lstFiles(i).ToLowerInvariant().EndsWith(".jpg") Or lstFiles(i).ToLowerInvariant().EndsWith(".bmp") Or lstFiles(i).ToLowerInvariant().EndsWith(".png") Or lstFiles(i).ToLowerInvariant().EndsWith(".tif") Then
+                    ' The name must end in a dot and one of the five extensions of the file dialog's
+                    ' filter, in any case, so "X.JPG" is added and "x.jpeg" is not.
+                    If lstFiles(i).EndsWith(".gif", StringComparison.OrdinalIgnoreCase) Or lstFiles(i).EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) Or lstFiles(i).EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) Or lstFiles(i).EndsWith(".png", StringComparison.OrdinalIgnoreCase) Or lstFiles(i).EndsWith(".tif", StringComparison.OrdinalIgnoreCase) Then
                         lstSS.Items.Add(lstFiles(i))
                     End If
 
@@ -52,7 +52,7 @@ Public Class Form1
                     lstFiles = System.IO.Directory.GetFiles(lstFolders(i))
                     If lstFiles.Length <> 0 Then
                         For k = 0 To lstFiles.Length - 1
-                            If lstFiles(k).ToLowerInvariant().EndsWith(".gif") Or lstFiles(k).ToLowerInvariant().EndsWith(".jpg") Or lstFiles(k).ToLowerInvariant().EndsWith(".bmp") Or lstFiles(k).ToLowerInvariant().EndsWith(".png") Or lstFiles(k).ToLowerInvariant().EndsWith(".tif") Then
+                            If lstFiles(k).EndsWith(".gif", StringComparison.OrdinalIgnoreCase) Or lstFiles(k).EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) Or lstFiles(k).EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) Or lstFiles(k).EndsWith(".png", StringComparison.OrdinalIgnoreCase) Or lstFiles(k).EndsWith(".tif", StringComparison.OrdinalIgnoreCase) Then
                                 lstSS.Items.Add(lstFiles(k))
                             End If
 
@@ -67,7 +67,7 @@ Public Class Form1
             If lstFiles2.Length <> 0 Then
                 For i = 0 To lstFiles2.Length - 1
 
-                    If lstFiles2(i).ToLowerInvariant().EndsWith(".gif") Or lstFiles2(i).ToLowerInvariant().EndsWith(".jpg") Or lstFiles2(i).ToLowerInvariant().EndsWith(".bmp") Or lstFiles2(i).ToLowerInvariant().EndsWith(".png") Or lstFiles2(i).ToLowerInvariant().EndsWith(".tif") Then
+                    If lstFiles2(i).EndsWith(".gif", StringComparison.OrdinalIgnoreCase) Or lstFiles2(i).EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) Or lstFiles2(i).EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) Or lstFiles2(i).EndsWith(".png", StringComparison.OrdinalIgnoreCase) Or lstFiles2(i).EndsWith(".tif", StringComparison.OrdinalIgnoreCase) Then
                         lstSS.Items.Add(lstFiles2(i))
 
                     End If
