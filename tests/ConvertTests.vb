@@ -62,8 +62,7 @@ Public Class ConvertTests
             ui.Find(Of RadioButton)("rbADD3").Checked = True
             Assert.Equal("转换完成", Run(ui))
 
-            Assert.Equal({"BAK_a.jpg", "BAK_b.jpg", "a.jpg", "a_BAK.jpg", "b.jpg", "b_BAK.jpg"},
-                         Directory.GetFiles(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
+            Assert.Equal({"BAK_a.jpg", "BAK_b.jpg", "a.jpg", "a_BAK.jpg", "b.jpg", "b_BAK.jpg"}, DestinationNames())
             Using overwritten = Image.FromFile(Path.Combine(dest, "a.jpg"))
                 Assert.Equal(New Size(40, 30), overwritten.Size)
             End Using
@@ -78,7 +77,7 @@ Public Class ConvertTests
             Assert.StartsWith("无法转换：" & Path.Combine(source, "c.png"), Run(ui))
             Assert.Equal("转换完成", ui.WaitForMessage())
             Assert.Equal("3/3", ui.Find(Of Label)("L7").Text)
-            Assert.Equal({"a.jpg", "b.jpg"}, Directory.GetFiles(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
+            Assert.Equal({"a.jpg", "b.jpg"}, DestinationNames())
         End Using
     End Sub
 
@@ -105,6 +104,11 @@ Public Class ConvertTests
     Private Function Run(ui As Ui) As String
         ui.Click("butChange")
         Return ui.WaitForMessage()
+    End Function
+
+    ''' <summary>The names of the files in the destination, in ordinal order.</summary>
+    Private Function DestinationNames() As IEnumerable(Of String)
+        Return Directory.GetFiles(dest).Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
