@@ -281,7 +281,7 @@ ConvertFailed:
     End Sub
 
     Private Sub butChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butChange.Click
-        Dim a As Boolean = False
+        Dim formatChosen As Boolean = False
         ' txtOpen and txtSave are filled only by the browse handlers, so empty text here means
         ' that step was skipped.
         If txtOpen.Text = "" Or txtSave.Text = "" Or lstSS.Items.Count = 0 Then
@@ -293,18 +293,18 @@ ConvertFailed:
 
             Select Case i
                 Case 1
-                    If chbGIF.Checked Then a = True
+                    If chbGIF.Checked Then formatChosen = True
                 Case 2
-                    If chbTIFF.Checked Then a = True
+                    If chbTIFF.Checked Then formatChosen = True
                 Case 3
-                    If chbPNG.Checked Then a = True
+                    If chbPNG.Checked Then formatChosen = True
                 Case 4
-                    If chbJPEG.Checked Then a = True
+                    If chbJPEG.Checked Then formatChosen = True
                 Case 5
-                    If chbBMP.Checked Then a = True
+                    If chbBMP.Checked Then formatChosen = True
             End Select
         Next
-        If a = False Then
+        If formatChosen = False Then
             MsgBox("你没有选择要转换的格式！", MsgBoxStyle.Information, "提示")
 
             Exit Sub
