@@ -39,7 +39,7 @@ Partial Class Form1
         Me.rbADD2 = New System.Windows.Forms.RadioButton
         Me.rbADD1 = New System.Windows.Forms.RadioButton
         Me.Label4 = New System.Windows.Forms.Label
-        Me.Button5 = New System.Windows.Forms.Button
+        Me.butSaveFolder = New System.Windows.Forms.Button
         Me.txtSave = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
         Me.Label2 = New System.Windows.Forms.Label
@@ -137,7 +137,7 @@ Partial Class Form1
         Me.GroupBox3.Controls.Add(Me.rbADD2)
         Me.GroupBox3.Controls.Add(Me.rbADD1)
         Me.GroupBox3.Controls.Add(Me.Label4)
-        Me.GroupBox3.Controls.Add(Me.Button5)
+        Me.GroupBox3.Controls.Add(Me.butSaveFolder)
         Me.GroupBox3.Controls.Add(Me.txtSave)
         Me.GroupBox3.Controls.Add(Me.Label3)
         Me.GroupBox3.Controls.Add(Me.Label2)
@@ -239,14 +239,14 @@ Partial Class Form1
         Me.Label4.TabIndex = 18
         Me.Label4.Text = "文件重名时:"
         '
-        'Button5
+        'butSaveFolder
         '
-        Me.Button5.Location = New System.Drawing.Point(349, 39)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(146, 23)
-        Me.Button5.TabIndex = 16
-        Me.Button5.Text = "浏览..."
-        Me.Button5.UseVisualStyleBackColor = True
+        Me.butSaveFolder.Location = New System.Drawing.Point(349, 39)
+        Me.butSaveFolder.Name = "butSaveFolder"
+        Me.butSaveFolder.Size = New System.Drawing.Size(146, 23)
+        Me.butSaveFolder.TabIndex = 16
+        Me.butSaveFolder.Text = "浏览..."
+        Me.butSaveFolder.UseVisualStyleBackColor = True
         '
         'txtSave
         '
@@ -412,7 +412,7 @@ Partial Class Form1
     Friend WithEvents rbADD2 As System.Windows.Forms.RadioButton
     Friend WithEvents rbADD1 As System.Windows.Forms.RadioButton
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents butSaveFolder As System.Windows.Forms.Button
     Friend WithEvents txtSave As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents L7 As System.Windows.Forms.Label

@@ -129,7 +129,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
+    Private Sub butSaveFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butSaveFolder.Click
         Dim FolderOpen As New FolderBrowserDialog
         FolderOpen.Description = "我们可以根据您的需求定制各种软件，联系QQ:10000001 ,购买各种技术光盘请访问淘宝店:http://shop.example"
         FolderOpen.ShowDialog()

@@ -97,7 +97,7 @@ Public Class ConvertTests
     ''' <summary>Picks the source folder and the destination through their buttons.</summary>
     Private Sub Prepare(ui As Ui)
         ui.Click("butOpenFolder", Ui.ChooseFolder(source))
-        ui.Click("Button5", Ui.ChooseFolder(dest))
+        ui.Click("butSaveFolder", Ui.ChooseFolder(dest))
     End Sub
 
     ''' <summary>Clicks 转换 and returns the message that ends the run.</summary>

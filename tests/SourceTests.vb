@@ -37,9 +37,9 @@ Public Class SourceTests
     <Fact>
     Sub DestinationShowsTheChosenFolder()
         Using ui As New Ui
-            Assert.Equal("您没有选择目的文件夹！", ui.Click("Button5", Ui.Cancel))
+            Assert.Equal("您没有选择目的文件夹！", ui.Click("butSaveFolder", Ui.Cancel))
             Assert.Equal("", ui.Find(Of TextBox)("txtSave").Text)
-            ui.Click("Button5", Ui.ChooseFolder(root))
+            ui.Click("butSaveFolder", Ui.ChooseFolder(root))
             Assert.Equal(root, ui.Find(Of TextBox)("txtSave").Text)
         End Using
     End Sub
